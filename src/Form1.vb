@@ -12,6 +12,71 @@ Public Class Form1
         Call clear_everything()
     End Sub
 
+    Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then Call get_cbMaps()
+    End Sub
+
+    ''' <summary>
+    ''' Map k is what analyzecondumpfile reads right after the k-th "All Stats Cleared" line, up to
+    ''' the next closing line. What comes before each "All Stats Cleared" is skipped unread.
+    ''' </summary>
+    Private Sub cbMaps_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbMaps.SelectedIndexChanged
+        Dim fileReader As System.IO.StreamReader
+        Dim allmaps As Boolean
+        Dim mapnumber As Integer
+        Dim atmap As Boolean
+
+        If cbMaps.SelectedIndex < 0 Then Exit Sub
+        maps_index = cbMaps.SelectedIndex
+        allmaps = Microsoft.VisualBasic.Left$(cbMaps.Items(maps_index), 4) = "All "
+        Call clear_everything()
+
+        fileReader = My.Computer.FileSystem.OpenTextFileReader(OpenFileDialog1.FileName)
+        atmap = skip_to_map(fileReader)
+        Do While atmap
+            mapnumber = mapnumber + 1
+            If allmaps Or mapnumber = maps_index + 1 Then
+                ' True: the map closed on the next "All Stats Cleared", so the next map starts here.
+                atmap = analyzecondumpfile(fileReader) OrElse skip_to_map(fileReader)
+            Else
+                atmap = skip_to_map(fileReader)
+            End If
+        Loop
+        fileReader.Close()
+
+        Call show_lists(False)
+    End Sub
+
+    ''' <summary>
+    ''' Reads up to and including the next "All Stats Cleared" line, matched as analyzecondumpfile
+    ''' matches it. False at the end of the file.
+    ''' </summary>
+    Private Function skip_to_map(ByVal fileReader As System.IO.StreamReader) As Boolean
+        Dim linetext As String
+        Do While Not fileReader.EndOfStream
+            linetext = fileReader.ReadLine()
+            If Mid$(linetext, 20, 3) = " : " Then linetext = Mid$(linetext, 23)
+            If StrComp(Microsoft.VisualBasic.Left$(linetext, 17), "All Stats Cleared", CompareMethod.Binary) = 0 Then Return True
+        Loop
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Fills the player, clan and weapon lists from what was read, or with recount from the
+    ''' obituary rows alone, then selects the earlier player again.
+    ''' </summary>
+    Private Sub show_lists(ByVal recount As Boolean)
+        list2_sorting = True
+        If recount Then
+            Call update_playerlist_from_obituarylist()
+        Else
+            Call update_playerlist()
+        End If
+        Call update_weaponlist()
+        list2_sorting = False
+        Call set_list2_selected_name()
+    End Sub
+
     ''' <summary>
     ''' Holds a row of a ListView and the column that sortlistview orders it by.
     ''' </summary>

@@ -4,6 +4,35 @@
 ''' </summary>
 Public Class Form1Tests
 
+    ''' <summary>
+    ''' Opens the test log as the Open button does once a file is chosen, with the check boxes as
+    ''' the window starts; map 1 is then shown.
+    ''' </summary>
+    Private Shared Function OpenLog() As Form1
+        Dim main As Form1 = Global.WindowsApplication1.My.MyProject.Forms.Form1
+        main.Show()
+        main.chkTeamKills.Checked = False
+        main.ckbRespawns.Checked = False
+        main.OpenFileDialog1.FileName = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "twomaps.log")
+        WindowsApplication1.Module1.get_cbMaps()
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' The list's rows, each as its first six columns joined by spaces, rows joined by "|".
+    ''' </summary>
+    Private Shared Function Shown(ByVal list As ListView) As String
+        Dim rows As New List(Of String)
+        For Each item As ListViewItem In list.Items
+            Dim texts As New List(Of String)
+            For idx As Integer = 0 To Math.Min(item.SubItems.Count, 6) - 1
+                texts.Add(item.SubItems(idx).Text)
+            Next
+            rows.Add(String.Join(" ", texts))
+        Next
+        Return String.Join("|", rows)
+    End Function
+
     Private Shared Function Column(ByVal list As ListView, ByVal index As Integer) As String
         Dim texts As New List(Of String)
         For Each item As ListViewItem In list.Items
@@ -22,5 +51,28 @@ Public Class Form1Tests
         Assert.Equal("a,b,c", Column(list, 0))
         WindowsApplication1.Module1.sortlistview(1, list, False)
         Assert.Equal("c,b,a", Column(list, 0))
+    End Sub
+
+    <Fact>
+    Public Sub OpeningALogShowsEachMapsOwnObituaries()
+        Dim main As Form1 = OpenLog()
+        Assert.Equal(New Object() {"Map 1 valley", "Map 2 island", "All 2 maps"}, main.cbMaps.Items.Cast(Of Object)().ToArray())
+
+        ' Map 1: the warm-up kill before "All Stats Cleared" and the chat line count nowhere.
+        Assert.Equal(8, main.ListView1.Items.Count)
+        Assert.Contains("ABC-Joe 03 01 03.00 00", Shown(main.ListView2))
+        Assert.Contains("XYZ-Ann 01 03 00.33 00", Shown(main.ListView2))
+        Assert.Contains("{TOTAL} 07 100.0|Assault Rifle 02 28.6", Shown(main.ListView3))
+        Assert.DoesNotContain("Respawn", Shown(main.ListView3))
+        Assert.Contains("ABC 03 02 01.50 00|02 XYZ 01 05 00.20 00|03 TOTAL 04 07 00.57 00", Shown(main.ListView5))
+        Assert.Equal(1, main.ListView2.SelectedItems.Count)
+
+        ' Map 2: the kills between the maps and after "Stopped" count nowhere.
+        main.cbMaps.SelectedIndex = 1
+        Assert.Equal("XYZ-Kim Hyperblaster ABC-Bob ", Shown(main.ListView1))
+
+        main.cbMaps.SelectedIndex = 2
+        Assert.Equal(9, main.ListView1.Items.Count)
+        Assert.Contains("TOTAL 05 08 00.63 00", Shown(main.ListView5))
     End Sub
 End Class
