@@ -10,6 +10,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call initialize_data()
         Call clear_everything()
+        cbClanSize.SelectedIndex = ClanTagSize - 2
     End Sub
 
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
@@ -45,6 +46,16 @@ Public Class Form1
         fileReader.Close()
 
         Call show_lists(False)
+    End Sub
+
+    ''' <summary>
+    ''' Team kills, respawns and the clan tag size recount the shown map from the obituary rows,
+    ''' without rereading the log.
+    ''' </summary>
+    Private Sub recount_lists(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTeamKills.CheckedChanged, ckbRespawns.CheckedChanged, cbClanSize.SelectedIndexChanged
+        clansize_index = cbClanSize.SelectedIndex
+        ClanTagSize = clansize_index + 2                'the choices start at 2
+        Call show_lists(True)
     End Sub
 
     ''' <summary>

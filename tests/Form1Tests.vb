@@ -5,14 +5,15 @@
 Public Class Form1Tests
 
     ''' <summary>
-    ''' Opens the test log as the Open button does once a file is chosen, with the check boxes as
-    ''' the window starts; map 1 is then shown.
+    ''' Opens the test log as the Open button does once a file is chosen, with the check boxes and
+    ''' the clan tag size as the window starts; map 1 is then shown.
     ''' </summary>
     Private Shared Function OpenLog() As Form1
         Dim main As Form1 = Global.WindowsApplication1.My.MyProject.Forms.Form1
         main.Show()
         main.chkTeamKills.Checked = False
         main.ckbRespawns.Checked = False
+        main.cbClanSize.SelectedIndex = 1
         main.OpenFileDialog1.FileName = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "twomaps.log")
         WindowsApplication1.Module1.get_cbMaps()
         Return main
@@ -74,5 +75,41 @@ Public Class Form1Tests
         main.cbMaps.SelectedIndex = 2
         Assert.Equal(9, main.ListView1.Items.Count)
         Assert.Contains("TOTAL 05 08 00.63 00", Shown(main.ListView5))
+    End Sub
+
+    <Fact>
+    Public Sub TeamKillsAndRespawnsRecountTheShownMap()
+        Dim main As Form1 = OpenLog()
+
+        ' ABC-Joe's knife kill of ABC-Bob shares the tag "ABC".
+        main.chkTeamKills.Checked = True
+        Assert.Contains("ABC-Joe 02 01 02.00 01", Shown(main.ListView2))
+        Assert.Contains("ABC 02 02 01.00 01", Shown(main.ListView5))
+
+        main.ckbRespawns.Checked = True
+        Assert.Contains("XYZ-Ann 01 04 00.25 00", Shown(main.ListView2))
+        Assert.Contains("{TOTAL} 08 100.0|Assault Rifle 02 25.0", Shown(main.ListView3))
+        Assert.Contains("Respawn 01 12.5", Shown(main.ListView3))
+
+        main.chkTeamKills.Checked = False
+        main.ckbRespawns.Checked = False
+        Assert.Contains("ABC-Joe 03 01 03.00 00", Shown(main.ListView2))
+        Assert.Contains("XYZ-Ann 01 03 00.33 00", Shown(main.ListView2))
+        Assert.DoesNotContain("Respawn", Shown(main.ListView3))
+    End Sub
+
+    <Fact>
+    Public Sub ClanTagSizeRegroupsClansAndTeamKills()
+        Dim main As Form1 = OpenLog()
+        main.chkTeamKills.Checked = True
+
+        main.cbClanSize.SelectedIndex = 3               'size 5: "ABC-J" and "ABC-B" differ
+        Assert.Equal(5, WindowsApplication1.Module1.ClanTagSize)
+        Assert.Contains("ABC-Joe 03 01 03.00 00", Shown(main.ListView2))
+        Assert.Equal(5, main.ListView5.Items.Count)   'four one-player clans and TOTAL
+
+        main.cbClanSize.SelectedIndex = 0               'size 2
+        Assert.Contains("ABC-Joe 02 01 02.00 01", Shown(main.ListView2))
+        Assert.Contains("AB 02 02 01.00 01|02 XY 01 05 00.20 00", Shown(main.ListView5))
     End Sub
 End Class
