@@ -59,6 +59,82 @@ Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Columns 1 to 5 sort; clicking the sorted column again reverses it. Each column's Tag holds
+    ''' its current direction (True = ascending), so update_playerlist sorts a recount the same
+    ''' way. Kills and Ratio sort on their hidden key columns, so ties fall to the next figure.
+    ''' </summary>
+    Private Sub ListView2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView2.ColumnClick
+        Dim column As Integer = e.Column
+
+        If column < PLAYERNAME Or column > PLAYERTKS Then Exit Sub
+        If column = PLAYERKILLS Then column = PLAYERKILLSRATIO
+        If column = PLAYERRATIO Then column = PLAYERRATIOKILLS
+
+        Call update_list2_colindex(column)
+        ListView2.Columns(e.Column).Tag = Not CBool(ListView2.Columns(e.Column).Tag)
+        ListView2.Columns(column).Tag = ListView2.Columns(e.Column).Tag
+
+        Call get_list2_selected_name()
+        list2_sorting = True
+        Call sortlistview(column, ListView2, ListView2.Columns(column).Tag)
+        Call rank_listview2()
+        list2_sorting = False
+        Call set_list2_selected_name()
+    End Sub
+
+    ''' <summary>
+    ''' Ascending on the first click of a column, reversed on each further click of it.
+    ''' </summary>
+    Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
+        If current_list1_sort_column <> e.Column Then
+            current_list1_sort_column = e.Column
+            ListView1.Columns(e.Column).Tag = 0
+        End If
+        ListView1.Columns(e.Column).Tag = Not CBool(ListView1.Columns(e.Column).Tag)
+        Call sortlistview(e.Column, ListView1, ListView1.Columns(e.Column).Tag)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the selected player's weapons with the kills made and the deaths suffered by each,
+    ''' counting the obituary rows as update_playerlist_from_obituarylist does.
+    ''' </summary>
+    Private Sub ListView2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
+        Dim strWeapon(NUM_WEAPONS + 1) As String
+        Dim intKills(NUM_WEAPONS + 1) As Integer
+        Dim intDeaths(NUM_WEAPONS + 1) As Integer
+        Dim numberofweapons As Integer
+        Dim idx As Integer
+        Dim killer As String, victim As String
+
+        If list2_sorting Then Exit Sub
+        Call get_list2_selected_name()
+
+        For Each item As ListViewItem In ListView1.Items
+            killer = item.SubItems(0).Text
+            victim = item.SubItems(2).Text
+            If ckbRespawns.Checked = False And item.SubItems(1).Text = "Respawn" Then Continue For
+            If StrComp(killer, selectedname, CompareMethod.Text) = 0 Then
+                If Not (chkTeamKills.Checked And StrComp(Microsoft.VisualBasic.Left(killer, ClanTagSize), Microsoft.VisualBasic.Left(victim, ClanTagSize), CompareMethod.Text) = 0) Then
+                    idx = getnameindex(item.SubItems(1).Text, strWeapon, numberofweapons)
+                    intKills(idx) = intKills(idx) + 1
+                End If
+            End If
+            If StrComp(victim, selectedname, CompareMethod.Text) = 0 Then
+                idx = getnameindex(item.SubItems(1).Text, strWeapon, numberofweapons)
+                intDeaths(idx) = intDeaths(idx) + 1
+            End If
+        Next
+
+        ListView4.BeginUpdate()
+        ListView4.Items.Clear()
+        ListView4.Columns(0).Text = selectedname
+        For idx = 1 To numberofweapons
+            ListView4.Items.Add(New ListViewItem(New String() {strWeapon(idx), Format(intKills(idx), "00"), Format(intDeaths(idx), "00")}))
+        Next
+        ListView4.EndUpdate()
+    End Sub
+
+    ''' <summary>
     ''' Reads up to and including the next "All Stats Cleared" line, matched as analyzecondumpfile
     ''' matches it. False at the end of the file.
     ''' </summary>

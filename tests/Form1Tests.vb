@@ -42,6 +42,16 @@ Public Class Form1Tests
         Return String.Join(",", texts)
     End Function
 
+    Private Shared Sub ClickHeader(ByVal list As ListView, ByVal index As Integer)
+        GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list, New Object() {New ColumnClickEventArgs(index)})
+    End Sub
+
+    Private Shared Sub SelectPlayer(ByVal main As Form1, ByVal name As String)
+        For Each item As ListViewItem In main.ListView2.Items
+            If item.SubItems(1).Text = name Then item.Selected = True
+        Next
+    End Sub
+
     <Fact>
     Public Sub SortListViewOrdersRowsByOneColumnBothWays()
         Dim list As New ListView
@@ -111,5 +121,59 @@ Public Class Form1Tests
         main.cbClanSize.SelectedIndex = 0               'size 2
         Assert.Contains("ABC-Joe 02 01 02.00 01", Shown(main.ListView2))
         Assert.Contains("AB 02 02 01.00 01|02 XY 01 05 00.20 00", Shown(main.ListView5))
+    End Sub
+
+    <Fact>
+    Public Sub PlayerHeaderClicksSortBothWaysAndKeepTheSelection()
+        Dim main As Form1 = OpenLog()
+        main.cbMaps.SelectedIndex = 2
+        Assert.Equal("ABC-Joe,XYZ-Kim,XYZ-Ann,ABC-Bob", Column(main.ListView2, 1))
+        SelectPlayer(main, "XYZ-Ann")
+
+        ClickHeader(main.ListView2, 1)                  'Name: ascending first
+        Assert.Equal("ABC-Bob,ABC-Joe,XYZ-Ann,XYZ-Kim", Column(main.ListView2, 1))
+        Assert.Equal("01,02,03,04", Column(main.ListView2, 0))
+        Assert.Equal("XYZ-Ann", main.ListView2.SelectedItems(0).SubItems(1).Text)
+        ClickHeader(main.ListView2, 1)
+        Assert.Equal("XYZ-Kim,XYZ-Ann,ABC-Joe,ABC-Bob", Column(main.ListView2, 1))
+
+        ClickHeader(main.ListView2, 4)                  'Ratio: descending first
+        Assert.Equal("ABC-Joe,XYZ-Kim,XYZ-Ann,ABC-Bob", Column(main.ListView2, 1))
+        ClickHeader(main.ListView2, 4)
+        Assert.Equal("ABC-Bob,XYZ-Ann,XYZ-Kim,ABC-Joe", Column(main.ListView2, 1))
+        Assert.Equal("XYZ-Ann", main.ListView2.SelectedItems(0).SubItems(1).Text)
+
+        ' A recount keeps the order.
+        main.ckbRespawns.Checked = True
+        Assert.Equal("ABC-Bob,XYZ-Ann,XYZ-Kim,ABC-Joe", Column(main.ListView2, 1))
+        ClickHeader(main.ListView2, 2)                  'Kills: descending first
+        Assert.Equal("ABC-Joe,XYZ-Kim,XYZ-Ann,ABC-Bob", Column(main.ListView2, 1))
+    End Sub
+
+    <Fact>
+    Public Sub ObituaryHeaderClicksSortAscendingThenReverse()
+        Dim main As Form1 = OpenLog()
+        ClickHeader(main.ListView1, 1)
+        Assert.Equal("Assault Rifle,Assault Rifle,Energy Shield,Fall,GPMG,Knife,Respawn,Vehicle Explosion", Column(main.ListView1, 1))
+        ClickHeader(main.ListView1, 1)
+        Assert.Equal("Vehicle Explosion,Respawn,Knife,GPMG,Fall,Energy Shield,Assault Rifle,Assault Rifle", Column(main.ListView1, 1))
+        ClickHeader(main.ListView1, 2)
+        Assert.Equal("ABC-Bob,ABC-Joe,XYZ-Ann,XYZ-Ann,XYZ-Ann,XYZ-Ann,XYZ-Kim,XYZ-Kim", Column(main.ListView1, 2))
+        ClickHeader(main.ListView1, 1)                  'a column chosen again starts ascending
+        Assert.StartsWith("Assault Rifle,", Column(main.ListView1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub SelectingAPlayerShowsTheirOwnWeapons()
+        Dim main As Form1 = OpenLog()
+        SelectPlayer(main, "ABC-Joe")
+        Assert.Equal("ABC-Joe", main.ListView4.Columns(0).Text)
+        Assert.Equal("Assault Rifle 02 00|GPMG 00 01|Knife 01 00", Shown(main.ListView4))
+
+        ' Respawn rows count only when Respawns is ticked.
+        SelectPlayer(main, "XYZ-Ann")
+        Assert.Equal("Assault Rifle 00 01|GPMG 01 00|Fall 00 01|Vehicle Explosion 00 01", Shown(main.ListView4))
+        main.ckbRespawns.Checked = True
+        Assert.Contains("Respawn 00 01", Shown(main.ListView4))
     End Sub
 End Class
