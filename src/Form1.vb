@@ -17,6 +17,19 @@ Public Class Form1
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then Call get_cbMaps()
     End Sub
 
+    Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
+        Form2.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Form3 reads the chat of the open file as it loads, so a window left open is closed first.
+    ''' </summary>
+    Private Sub btnChatLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChatLog.Click
+        If Not file_exists(OpenFileDialog1.FileName) Then Exit Sub
+        Form3.Close()
+        Form3.Show()
+    End Sub
+
     ''' <summary>
     ''' Map k is what analyzecondumpfile reads right after the k-th "All Stats Cleared" line, up to
     ''' the next closing line. What comes before each "All Stats Cleared" is skipped unread.

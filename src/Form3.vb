@@ -17,6 +17,14 @@ Public Class Form3
     End Sub
 
     Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        ' The chat of the open file: each line, after the time prefix that analyzecondumpfile
+        ' strips, in which a player's name is followed by ": ". "Map: " lines are not chat.
+        Dim linetext As String
+        Dim chat As String = ""
+        For Each linetext In System.IO.File.ReadAllLines(Form1.OpenFileDialog1.FileName)
+            If Mid$(linetext, 20, 3) = " : " Then linetext = Mid$(linetext, 23)
+            If InStr(linetext, ": ") > 1 And InStr(1, linetext, "Map: ", CompareMethod.Text) <> 1 Then chat = chat & linetext & vbLf
+        Next
+        rtbChat.Text = chat
     End Sub
 End Class

@@ -1009,9 +1009,10 @@ tagerr:
         End Sub
         Private Sub Delete(ByVal sender As Object, ByVal e As EventArgs)
             ' Removes the selection by rebuilding Text, then puts the caret back where the
-            ' selection began.
+            ' selection began. Its length is read from SelectedText: under Mono, SelectionLength
+            ' counts each line break in the selection twice.
             Dim start As Integer = mBox.SelectionStart
-            mBox.Text = mBox.Text.Substring(0, start) & mBox.Text.Substring(start + mBox.SelectionLength)
+            mBox.Text = mBox.Text.Substring(0, start) & mBox.Text.Substring(start + mBox.SelectedText.Length)
             mBox.SelectionStart = start
             mBox.SelectionLength = 0
         End Sub

@@ -176,4 +176,36 @@ Public Class Form1Tests
         main.ckbRespawns.Checked = True
         Assert.Contains("Respawn 00 01", Shown(main.ListView4))
     End Sub
+
+    <Fact>
+    Public Sub ChatLogShowsOnlyTheChatLines()
+        Dim main As Form1 = OpenLog()
+        main.btnChatLog.PerformClick()
+        Dim chat As Form3 = Global.WindowsApplication1.My.MyProject.Forms.Form3
+        Assert.Equal("ABC-Joe: nice one" & vbLf & "XYZ-Ann: gg" & vbLf, chat.rtbChat.Text)
+
+        ' The right-click menu's Delete removes a selection that spans a line break. Display
+        ' would hand it the box, but its menu waits for a click, so the box is handed over here.
+        Dim menu As Object = WindowsApplication1.Module1.RtbContextMenu1
+        menu.GetType().GetField("mBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(menu, chat.rtbChat)
+        chat.rtbChat.SelectionStart = 0
+        chat.rtbChat.SelectionLength = 20
+        menu.MenuItems(5).PerformClick()
+        Assert.Equal("Z-Ann: gg" & vbLf, chat.rtbChat.Text)
+        chat.Close()
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsItsTextAndCloses()
+        Dim main As Form1 = OpenLog()
+        Dim help As Form2 = Global.WindowsApplication1.My.MyProject.Forms.Form2
+        Dim text As String = Nothing
+        AddHandler help.Shown, Sub()
+                                   text = help.rtbHelp.Text
+                                   help.btnCLose.PerformClick()
+                               End Sub
+        main.btnHelp.PerformClick()                     'returns once Close has closed the dialog
+        Assert.Contains("opens a console text or log file and analyzes all the obituary information", text)
+        Assert.False(help.Visible)
+    End Sub
 End Class
