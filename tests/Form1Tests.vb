@@ -116,7 +116,7 @@ Public Class Form1Tests
         main.cbClanSize.SelectedIndex = 3               'size 5: "ABC-J" and "ABC-B" differ
         Assert.Equal(5, WindowsApplication1.Module1.ClanTagSize)
         Assert.Contains("ABC-Joe 03 01 03.00 00", Shown(main.ListView2))
-        Assert.Equal(5, main.ListView5.Items.Count)   'four one-player clans and TOTAL
+        Assert.Equal(5, main.ListView5.Items.Count)     'four one-player clans and TOTAL
 
         main.cbClanSize.SelectedIndex = 0               'size 2
         Assert.Contains("ABC-Joe 02 01 02.00 01", Shown(main.ListView2))
