@@ -126,11 +126,10 @@ Public Class Form1
             killer = item.SubItems(0).Text
             victim = item.SubItems(2).Text
             If ckbRespawns.Checked = False And item.SubItems(1).Text = "Respawn" Then Continue For
-            If StrComp(killer, selectedname, CompareMethod.Text) = 0 Then
-                If Not (chkTeamKills.Checked And StrComp(Microsoft.VisualBasic.Left(killer, ClanTagSize), Microsoft.VisualBasic.Left(victim, ClanTagSize), CompareMethod.Text) = 0) Then
-                    idx = getnameindex(item.SubItems(1).Text, strWeapon, numberofweapons)
-                    intKills(idx) = intKills(idx) + 1
-                End If
+            ' With team kills on, a kill of a player with the same clan tag is a TK, not a kill.
+            If StrComp(killer, selectedname, CompareMethod.Text) = 0 And Not (chkTeamKills.Checked And StrComp(Microsoft.VisualBasic.Left(killer, ClanTagSize), Microsoft.VisualBasic.Left(victim, ClanTagSize), CompareMethod.Text) = 0) Then
+                idx = getnameindex(item.SubItems(1).Text, strWeapon, numberofweapons)
+                intKills(idx) = intKills(idx) + 1
             End If
             If StrComp(victim, selectedname, CompareMethod.Text) = 0 Then
                 idx = getnameindex(item.SubItems(1).Text, strWeapon, numberofweapons)
