@@ -629,7 +629,7 @@ tagerr:
         ' TKs with colt "00". Column 6 then reads "12" & "001.500" & "97" = "1200150097". A
         ' descending sort puts more kills first, then the higher ratio, then fewer TKs.
         For idx1 = 1 To numberofplayers
-            newratio = intKills(idx1) / intDeaths(idx1)         'use ratio of kills to deaths.
+            newratio = intKills(idx1) / Math.Max(intDeaths(idx1), 1) 'use ratio of kills to deaths; no deaths counts as one.
             '          strplayer, intkills, intdeaths, ratio, intTKs, sort keys
             Form1.ListView2.Items.Add(New ListViewItem(New String() {"", _
                                                                       strPlayer(idx1), _
@@ -718,7 +718,7 @@ tagerr:
 
 
         For idx1 = 1 To numberofclans - 1
-            newratio = intClanKills(idx1) / intClanDeaths(idx1)
+            newratio = intClanKills(idx1) / Math.Max(intClanDeaths(idx1), 1)
             Form1.ListView5.Items.Add(New ListViewItem(New String() {"", _
                                                                       strClan(idx1), _
                                                                       Format(intClanKills(idx1), colt), _
@@ -746,7 +746,7 @@ tagerr:
 
             'calculate the total here
             idx1 = numberofclans
-            newratio = intClanKills(idx1) / intClanDeaths(idx1)
+            newratio = intClanKills(idx1) / Math.Max(intClanDeaths(idx1), 1)
             ' The total row is added after sorting so it stays at the bottom. It is then ranked
             ' with the rest and selected by index numberofclans - 1, which is the last row.
             Form1.ListView5.Items.Add(New ListViewItem(New String() {"", strClan(idx1), _

@@ -81,6 +81,7 @@ Public Class Form1Tests
         ' Map 2: the kills between the maps and after "Stopped" count nowhere.
         main.cbMaps.SelectedIndex = 1
         Assert.Equal("XYZ-Kim Hyperblaster ABC-Bob ", Shown(main.ListView1))
+        Assert.Contains("XYZ-Kim 01 00 01.00 00", Shown(main.ListView2))    'no deaths counts as one
 
         main.cbMaps.SelectedIndex = 2
         Assert.Equal(9, main.ListView1.Items.Count)
