@@ -559,22 +559,20 @@ tagerr:
 
         Dim item As Object
         Dim idxName As Integer
-        Dim killedby As String, victim As String, obit_reason As String
+        Dim victim As String, killer As String, obit_reason As String
 
         For Each item In Form1.ListView1.Items
 
-            ' victim holds column 0, the killer or "Suicide"; killedby holds column 2, the one who
-            ' died. This matches the row order written in analyzecondumpfile.
-            victim = item.SubItems(0).Text      'Victim
+            killer = item.SubItems(0).Text      'killer or "Suicide"
             obit_reason = item.SubItems(1).Text 'obituary reason
-            killedby = item.SubItems(2).Text    'killedby
+            victim = item.SubItems(2).Text      'Victim
 
             If Form1.ckbRespawns.Checked = False And obit_reason = "Respawn" Then
             Else
-                If StrComp(victim, "Suicide") <> 0 Then          ' add kill to killer
-                    idxName = getnameindex(victim, strPlayer, numberofplayers)
+                If StrComp(killer, "Suicide") <> 0 Then          ' add kill to killer
+                    idxName = getnameindex(killer, strPlayer, numberofplayers)
                     If Form1.chkTeamKills.Checked = True Then
-                        If StrComp(Microsoft.VisualBasic.Left(victim, ClanTagSize), Microsoft.VisualBasic.Left(killedby, ClanTagSize), CompareMethod.Text) = 0 Then
+                        If StrComp(Microsoft.VisualBasic.Left(killer, ClanTagSize), Microsoft.VisualBasic.Left(victim, ClanTagSize), CompareMethod.Text) = 0 Then
                             intTKs(idxName) = intTKs(idxName) + 1
                         Else
                             intKills(idxName) = intKills(idxName) + 1
@@ -585,7 +583,7 @@ tagerr:
                 End If
 
                 ' add death for person that has been killed
-                idxName = getnameindex(killedby, strPlayer, numberofplayers)
+                idxName = getnameindex(victim, strPlayer, numberofplayers)
                 intDeaths(idxName) = intDeaths(idxName) + 1
             End If
 
