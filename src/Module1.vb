@@ -680,18 +680,16 @@ tagerr:
             intClanKills(idxClan) = intClanKills(idxClan) + intKills(idx1)            'add the kills and deaths to the players clan
             intClanDeaths(idxClan) = intClanDeaths(idxClan) + intDeaths(idx1)
             intClanTKs(idxClan) = intClanTKs(idxClan) + intTKs(idx1)
-            ' sumT holds kills, sumK deaths and sumD TKs; the lines below store them in that
-            ' order.
-            sumT = sumT + intKills(idx1)
-            sumK = sumK + intDeaths(idx1)
-            sumD = sumD + intTKs(idx1)
+            sumK = sumK + intKills(idx1)
+            sumD = sumD + intDeaths(idx1)
+            sumT = sumT + intTKs(idx1)
         Next
         ' "TOTAL" is looked up after every clan, so as a new entry it lands at numberofclans. The
         ' loops below stop at numberofclans - 1 to leave it out.
         idxClan = getnameindex("TOTAL", strClan, numberofclans)     'the total for last line in ListView5
-        intClanKills(idxClan) = sumT
-        intClanDeaths(idxClan) = sumK
-        intClanTKs(idxClan) = sumD
+        intClanKills(idxClan) = sumK
+        intClanDeaths(idxClan) = sumD
+        intClanTKs(idxClan) = sumT
 
         For idx1 = 1 To numberofclans - 1
             If intClanKills(idx1) > maxv Then maxv = intClanKills(idx1)
@@ -727,16 +725,16 @@ tagerr:
 
         If Form1.ListView5.Items.Count Then
             Call sortlistview(2, Form1.ListView5, False)
-            If sumT > 999 Then
+            If sumK > 999 Then
                 colt = "#0000"
-            ElseIf sumT > 99 Then
+            ElseIf sumK > 99 Then
                 colt = "#000"
             Else
                 colt = "#00"            ' set to a string of two #s.
             End If
-            If sumK > 999 Then
+            If sumD > 999 Then
                 colr = "#0000"
-            ElseIf sumK > 99 Then
+            ElseIf sumD > 99 Then
                 colr = "#000"
             Else
                 colr = "#00"            ' set to a string of two #s.
