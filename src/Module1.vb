@@ -6,7 +6,7 @@ Module Module1
     Public clansize_index As Integer
     Public maps_index As Integer
 
-    Public list2defaultsortorder(0 To 5) As Boolean
+    Public list2defaultsortorder(0 To PLAYERTKS) As Boolean
 
     Private numberofweapons As Integer
     Private numberofplayers As Integer
@@ -103,7 +103,7 @@ Module Module1
             list2sortedcol = column
 
             'new sort column
-            For idx As Integer = 1 To 5             'from PLAYERRANK + 1
+            For idx As Integer = PLAYERRANK + 1 To PLAYERTKS
                 If idx <> list2sortedcol Then
                     Form1.ListView2.Columns(idx).Tag = list2defaultsortorder(idx)
                 End If
@@ -118,15 +118,15 @@ Module Module1
         'set the default sort order from that (rather than have public array).
         '"Tag" property of each column is set to Boolean data type. True = start with
         'sorting in descending order, False = start with sorting in ascending order.
-        For idx = 1 To 5              'from PLAYERRANK + 1
+        For idx = PLAYERRANK + 1 To PLAYERTKS
             ' Must run before the Tags of columns 2 and 6 are overwritten below, so the stored
             ' defaults are the designer values.
             list2defaultsortorder(idx) = Form1.ListView2.Columns(idx).Tag
         Next idx
         ' Start sorted on hidden column 6, whose key leads with kills. Tag 0 converts to False.
-        list2sortedcol = 6          'PLAYERKILLSRATIO - sort col2 with highest ratio at start
-        Form1.ListView2.Columns(6).Tag = 0
-        Form1.ListView2.Columns(2).Tag = 0
+        list2sortedcol = PLAYERKILLSRATIO          'sort col2 with highest ratio at start
+        Form1.ListView2.Columns(PLAYERKILLSRATIO).Tag = 0
+        Form1.ListView2.Columns(PLAYERKILLS).Tag = 0
 
         weapon(1) = "[Respawn] "
         weapon(2) = "[Assault Rifle] "
