@@ -263,14 +263,12 @@ tagerr:
         Dim counter As Integer
         Dim maptext As String
         Dim linetext As String
-        Dim success As String
         Form1.cbMaps.Items.Clear()
         maps_index = 0
         If Not file_exists(Form1.OpenFileDialog1.FileName) Then Exit Sub
 
         fileReader = My.Computer.FileSystem.OpenTextFileReader(Form1.OpenFileDialog1.FileName)
         counter = 0
-        success = "All Stats Cleared"
         maptext = ""
 
         Do While Not (fileReader.EndOfStream = True)
@@ -289,7 +287,7 @@ tagerr:
                 ' A map is listed when its "All Stats Cleared" line is seen, named after the
                 ' latest "Map:" line. Everything from the first "." on is dropped, so "island.map"
                 ' becomes "island".
-                If InStr(1, linetext, success, CompareMethod.Text) = 1 Then
+                If InStr(1, linetext, "All Stats Cleared", CompareMethod.Text) = 1 Then
                     'strip any file extension 
                     mapstart = InStr(maptext, ".", CompareMethod.Binary)
                     If mapstart <> 0 Then maptext = Microsoft.VisualBasic.Left$(maptext, mapstart - 1)
@@ -439,7 +437,7 @@ tagerr:
                 Do
 
                     ' the function Instr returns the position or zero if the next parameter is not found from the offset position of the previous string search
-                    pos = InStr(CInt(pos), inputtext, enddelim, CompareMethod.Text)
+                    pos = InStr(pos, inputtext, enddelim, CompareMethod.Text)
 
                     If pos Then
                         'additional check to confirm it is the weapon
@@ -906,15 +904,10 @@ tagerr:
 
         Dim reg_value As String
         Dim pos As Long
-        Dim prog_name As String
-        Dim spaces__To_255 As String
         Dim app_path As String
         Dim prog_id As Long
         Dim app_start_folder As String
 
-        prog_name = ""
-        ' Initialize strings.
-        spaces__To_255 = Microsoft.VisualBasic.Space$(255)
         ' Read the Registry to find the web browser program.
 
         reg_value = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Classes\HTTP\shell\open\command", "", Nothing)
@@ -925,8 +918,6 @@ tagerr:
             ' Keeps the text up to and including the last ".exe" (pos + 3 ends on the "e"),
             ' dropping any arguments after it.
             reg_value = Microsoft.VisualBasic.Left$(reg_value, pos + 3)
-
-            prog_name = reg_value
         End If
 
         app_start_folder = ""
